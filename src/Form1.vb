@@ -319,6 +319,8 @@ Public Class Form1
 
             'Amended 28/1/03
             AngDisc = ArcTangent(Ky, Kx) - ArcTangent(Py, Px)
+            If AngDisc > Pi Then AngDisc -= 2 * Pi
+            If AngDisc < -Pi Then AngDisc += 2 * Pi
             RadDisc = Sqrt(Py * Py + Px * Px) - Sqrt(Ky * Ky + Kx * Kx)
 
             'Track the extremes of the discrepancy
@@ -509,6 +511,10 @@ Public Class Form1
 
         'reset the counter for the discrepancy
         time = 0 'Begin a new analysis
+        AngDiscMax = 0
+        AngDiscMin = 0
+        RadDiscMax = 0
+        RadDiscMin = 0
 
     End Sub
 
