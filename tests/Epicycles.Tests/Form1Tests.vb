@@ -31,6 +31,14 @@ Public Class Form1Tests
         Return CDbl(Regex.Match(l.Text, "-?\d*\.\d+").Value)
     End Function
 
+    ' Extremes cleared just before the last recalculation hold its readings alone.
+    Private Shared Sub AssertExtremesJustCleared(ByVal f As Form1)
+        Assert.Equal(Math.Max(0, Reading(f.Label7)), Reading(f.Label8))
+        Assert.Equal(Math.Min(0, Reading(f.Label7)), Reading(f.Label9))
+        Assert.Equal(Math.Max(0, Reading(f.Label10)), Reading(f.Label11))
+        Assert.Equal(Math.Min(0, Reading(f.Label10)), Reading(f.Label12))
+    End Sub
+
     Private Shared Function WhitePixels(ByVal f As Form1) As Integer
         Dim bmp As Bitmap = CType(f.PictureBox1.BackgroundImage, Bitmap)
         Dim count As Integer
@@ -92,11 +100,7 @@ Public Class Form1Tests
             Tick(f, 600)
             f.RadioButton1.Checked = True
             Tick(f)
-            ' One tick into the Moon: each Max is that tick's reading and each Min is still cleared.
-            Assert.Equal(Reading(f.Label7), Reading(f.Label8))
-            Assert.Equal(0.0, Reading(f.Label9))
-            Assert.Equal(Reading(f.Label10), Reading(f.Label11))
-            Assert.Equal(0.0, Reading(f.Label12))
+            AssertExtremesJustCleared(f)
         End Using
     End Sub
 
@@ -132,8 +136,7 @@ Public Class Form1Tests
             Assert.Equal(10D, f.NumericUpDown3.Value)
             Assert.Equal("Offset fraction = 10 %", f.Label2.Text)
             Assert.NotEqual(before, Reading(f.Label10))
-            Assert.Equal(Math.Max(0, Reading(f.Label7)), Reading(f.Label8))
-            Assert.Equal(Math.Min(0, Reading(f.Label7)), Reading(f.Label9))
+            AssertExtremesJustCleared(f)
         End Using
     End Sub
 
@@ -210,10 +213,7 @@ Public Class Form1Tests
             f.Button2.PerformClick()
             ' At time 0 the real and simulated Moon lie on one line from the Earth.
             Assert.Equal(0.0, Reading(f.Label7))
-            Assert.Equal(0.0, Reading(f.Label8))
-            Assert.Equal(0.0, Reading(f.Label9))
-            Assert.Equal(Reading(f.Label10), Reading(f.Label11))
-            Assert.Equal(0.0, Reading(f.Label12))
+            AssertExtremesJustCleared(f)
         End Using
     End Sub
 
