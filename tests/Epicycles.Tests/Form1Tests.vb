@@ -94,23 +94,15 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ChoosingAnotherSystemClearsTheExtremes()
-        Using f As Form1 = Shown()
-            f.RadioButton3.Checked = True
-            Tick(f, 600)
-            f.RadioButton1.Checked = True
-            Tick(f)
-            AssertExtremesJustCleared(f)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub MarsAngularExtremesStayWithinHalfATurn()
+    Public Sub MarsExtremesStayWithinHalfATurnAndChoosingMoonClearsThem()
         Using f As Form1 = Shown()
             f.RadioButton3.Checked = True
             Tick(f, 600)
             Assert.InRange(Reading(f.Label8), 0.0, 180.0)
             Assert.InRange(Reading(f.Label9), -180.0, 0.0)
+            f.RadioButton1.Checked = True
+            Tick(f)
+            AssertExtremesJustCleared(f)
         End Using
     End Sub
 
