@@ -162,8 +162,10 @@ Public Class Form1
             For i As Integer = -200 To 200 Step 40
                 .DrawLine(Pens.LightGray, i, -50, i, 50)
             Next i
-            .DrawString("LEAD", New Font("Ariel", 12), Brushes.White, -290, -40)
-            .DrawString("LAG", New Font("Ariel", 12), Brushes.White, 246, -40)
+            Using labelfont As New Font("Ariel", 12)
+                .DrawString("LEAD", labelfont, Brushes.White, -290, -40)
+                .DrawString("LAG", labelfont, Brushes.White, 246, -40)
+            End Using
             Select Case mode
                 Case "Moon"
                     outer = 10
@@ -192,11 +194,17 @@ Public Class Form1
             .ScaleTransform(1, -1)
 
             'Shells of the outer sphere, the Sun and the Moon
-            FillCircle(e.Graphics, New SolidBrush(Color.FromArgb(-12562368)), 0, 0, Douter)
+            Using shell As New SolidBrush(Color.FromArgb(-12562368))
+                FillCircle(e.Graphics, shell, 0, 0, Douter)
+            End Using
             ' The shells are filled largest first, so each smaller disc paints over the larger
             ' one. Reordering them would hide the inner shells.
-            FillCircle(e.Graphics, New SolidBrush(Color.FromArgb(-11509680)), 0, 0, Dsun)
-            FillCircle(e.Graphics, New SolidBrush(Color.FromArgb(-9404304)), 0, 0, Dmoon)
+            Using shell As New SolidBrush(Color.FromArgb(-11509680))
+                FillCircle(e.Graphics, shell, 0, 0, Dsun)
+            End Using
+            Using shell As New SolidBrush(Color.FromArgb(-9404304))
+                FillCircle(e.Graphics, shell, 0, 0, Dmoon)
+            End Using
             outer = 2
             inner = 4
 
@@ -206,7 +214,9 @@ Public Class Form1
             ' Its shell is the 100 px disc around that centre.
             Dim mx As Double = Dmars * (Cos(theta1) + Rmars * Cos(theta1 / Pmars))
             Dim my As Double = Dmars * (Sin(theta1) + Rmars * Sin(theta1 / Pmars))
-            FillCircle(e.Graphics, New SolidBrush(Color.FromArgb(-10983336)), Dmars * Rmars * Cos(theta1 / Pmars), Dmars * Rmars * Sin(theta1 / Pmars), Dmars)
+            Using shell As New SolidBrush(Color.FromArgb(-10983336))
+                FillCircle(e.Graphics, shell, Dmars * Rmars * Cos(theta1 / Pmars), Dmars * Rmars * Sin(theta1 / Pmars), Dmars)
+            End Using
             FillCircle(e.Graphics, Brushes.Orange, mx, my, outer)
 
             Dim sx As Double = Dsun * Cos(theta1)
@@ -217,7 +227,9 @@ Public Class Form1
             ' Dvenus·Rvenus ≈ 17 px from it and turns once per Pvenus.
             Dim vx As Double = Dvenus * (Cos(theta1) + Rvenus * Cos(theta1 / Pvenus))
             Dim vy As Double = Dvenus * (Sin(theta1) + Rvenus * Sin(theta1 / Pvenus))
-            FillCircle(e.Graphics, New SolidBrush(Color.FromArgb(-9930648)), Dvenus * Cos(theta1), Dvenus * Sin(theta1), Dvenus * Rvenus)
+            Using shell As New SolidBrush(Color.FromArgb(-9930648))
+                FillCircle(e.Graphics, shell, Dvenus * Cos(theta1), Dvenus * Sin(theta1), Dvenus * Rvenus)
+            End Using
             FillCircle(e.Graphics, Brushes.White, vx, vy, outer)
 
             ' The Moon turns 1/0.08 = 12.5 times per revolution of the Sun.
@@ -523,6 +535,7 @@ Public Class Form1
         Dim bg As Graphics
         bg = Graphics.FromImage(Background)
         bg.Clear(Color.Black)
+        bg.Dispose()
     End Sub
 
     Private Sub StartStopButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
