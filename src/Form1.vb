@@ -373,13 +373,13 @@ Public Class Form1
         Select Case True
             Case RadioButton1.Checked 'Moon
                 mode = "Moon"
-                With CheckBox2 : .Hide() : End With
-                With GroupBox2 : .Show() : End With
-                With GroupBox3 : .Show() : End With
-                With CheckBox1 : .Show() : End With
-                With PictureBox1 : .Show() : End With
-                With PictureBox2 : .Show() : End With
-                With PictureBox3 : .Hide() : End With
+                CheckBox2.Hide()
+                GroupBox2.Show()
+                GroupBox3.Show()
+                CheckBox1.Show()
+                PictureBox1.Show()
+                PictureBox2.Show()
+                PictureBox3.Hide()
                 deferent1 = 160 : deferent2 = 0 : ratio = 1
                 NumericUpDown6.Value = 5.5D
                 ' ValueChanged is raised only when Value actually changes, so eccentricity is also
@@ -405,13 +405,13 @@ Public Class Form1
 
             Case RadioButton2.Checked 'Venus
                 mode = "Venus"
-                With CheckBox2 : .Hide() : End With
-                With GroupBox2 : .Show() : End With
-                With GroupBox3 : .Show() : End With
-                With CheckBox1 : .Show() : End With
-                With PictureBox1 : .Show() : End With
-                With PictureBox2 : .Show() : End With
-                With PictureBox3 : .Hide() : End With
+                CheckBox2.Hide()
+                GroupBox2.Show()
+                GroupBox3.Show()
+                CheckBox1.Show()
+                PictureBox1.Show()
+                PictureBox2.Show()
+                PictureBox3.Hide()
                 deferent1 = 100 : deferent2 = 72 : ratio = Pvenus
                 NumericUpDown6.Value = 1.6D
                 eccentricity = CDbl(Decimal.Divide(NumericUpDown6.Value, 100))
@@ -443,13 +443,13 @@ Public Class Form1
 
             Case RadioButton3.Checked 'Mars
                 mode = "Mars"
-                With CheckBox2 : .Show() : End With
-                With GroupBox2 : .Show() : End With
-                With GroupBox3 : .Show() : End With
-                With CheckBox1 : .Show() : End With
-                With PictureBox1 : .Show() : End With
-                With PictureBox2 : .Show() : End With
-                With PictureBox3 : .Hide() : End With
+                CheckBox2.Show()
+                GroupBox2.Show()
+                GroupBox3.Show()
+                CheckBox1.Show()
+                PictureBox1.Show()
+                PictureBox2.Show()
+                PictureBox3.Hide()
                 deferent1 = 120 : deferent2 = 80 : ratio = 1 / Pmars
                 NumericUpDown6.Value = 9
                 eccentricity = CDbl(Decimal.Divide(NumericUpDown6.Value, 100))
