@@ -194,15 +194,15 @@ Public Class Form1
             .ScaleTransform(1, -1)
 
             'Shells of the outer sphere, the Sun and the Moon
-            Using shell As New SolidBrush(Color.FromArgb(-12562368))
+            Using shell As New SolidBrush(Color.FromArgb(64, 80, 64))
                 FillCircle(e.Graphics, shell, 0, 0, Douter)
             End Using
             ' The shells are filled largest first, so each smaller disc paints over the larger
             ' one. Reordering them would hide the inner shells.
-            Using shell As New SolidBrush(Color.FromArgb(-11509680))
+            Using shell As New SolidBrush(Color.FromArgb(80, 96, 80))
                 FillCircle(e.Graphics, shell, 0, 0, Dsun)
             End Using
-            Using shell As New SolidBrush(Color.FromArgb(-9404304))
+            Using shell As New SolidBrush(Color.FromArgb(112, 128, 112))
                 FillCircle(e.Graphics, shell, 0, 0, Dmoon)
             End Using
             outer = 2
@@ -214,7 +214,7 @@ Public Class Form1
             ' Its shell is the 100 px disc around that centre.
             Dim mx As Double = Dmars * (Cos(theta1) + Rmars * Cos(theta1 / Pmars))
             Dim my As Double = Dmars * (Sin(theta1) + Rmars * Sin(theta1 / Pmars))
-            Using shell As New SolidBrush(Color.FromArgb(-10983336))
+            Using shell As New SolidBrush(Color.FromArgb(88, 104, 88))
                 FillCircle(e.Graphics, shell, Dmars * Rmars * Cos(theta1 / Pmars), Dmars * Rmars * Sin(theta1 / Pmars), Dmars)
             End Using
             FillCircle(e.Graphics, Brushes.Orange, mx, my, outer)
@@ -227,7 +227,7 @@ Public Class Form1
             ' Dvenus·Rvenus ≈ 17 px from it and turns once per Pvenus.
             Dim vx As Double = Dvenus * (Cos(theta1) + Rvenus * Cos(theta1 / Pvenus))
             Dim vy As Double = Dvenus * (Sin(theta1) + Rvenus * Sin(theta1 / Pvenus))
-            Using shell As New SolidBrush(Color.FromArgb(-9930648))
+            Using shell As New SolidBrush(Color.FromArgb(104, 120, 104))
                 FillCircle(e.Graphics, shell, Dvenus * Cos(theta1), Dvenus * Sin(theta1), Dvenus * Rvenus)
             End Using
             FillCircle(e.Graphics, Brushes.White, vx, vy, outer)
