@@ -654,11 +654,11 @@ Public Class Form1
 
     Private Sub HelpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The help file is expected next to the executable.
-        Dim ll As String = My.Application.Info.DirectoryPath & "\Help.chm"
-        Debug.Print(ll)
+        Dim helpfile As String = My.Application.Info.DirectoryPath & "\Help.chm"
+        Debug.Print(helpfile)
 
-        If IO.File.Exists(ll) Then
-            Process.Start(ll)
+        If IO.File.Exists(helpfile) Then
+            Process.Start(helpfile)
 
         Else
             MsgBox("I cannot find a help file")
