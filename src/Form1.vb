@@ -343,14 +343,14 @@ Public Class Form1
 
             'Plot the discrepancy plot
             'errors is plotted as a variation in longitude in degrees
-            Label7.Text = "Angular discrepancy = " & (Format(180 * AngDisc / Pi, ".00"))
-            Label8.Text = "Max: " & (Format(180 * AngDiscMax / Pi, ".00"))
-            Label9.Text = "Min: " & (Format(180 * AngDiscMin / Pi, ".00")) & " degrees"
+            Label7.Text = "Angular discrepancy = " & Format(180 * AngDisc / Pi, ".00")
+            Label8.Text = "Max: " & Format(180 * AngDiscMax / Pi, ".00")
+            Label9.Text = "Min: " & Format(180 * AngDiscMin / Pi, ".00") & " degrees"
             ' RadDisc is shown as a percent of deferent1, so a 1.6 px gap on the Moon's 160 px
             ' deferent reads 1.00.
-            Label10.Text = "Radial discrepancy = " & (Format(100 * RadDisc / deferent1, ".00"))
-            Label11.Text = "Max: " & (Format(100 * RadDiscMax / deferent1, ".00"))
-            Label12.Text = "Min: " & (Format(100 * RadDiscMin / deferent1, ".00")) & " %"
+            Label10.Text = "Radial discrepancy = " & Format(100 * RadDisc / deferent1, ".00")
+            Label11.Text = "Max: " & Format(100 * RadDiscMax / deferent1, ".00")
+            Label12.Text = "Min: " & Format(100 * RadDiscMin / deferent1, ".00") & " %"
 
         End If
 
